@@ -38,7 +38,7 @@ Public Class SerialTests
                     'Mono's ReadExisting waits for data when none is there
                     If Device.BytesToRead > 0 Then strReceived &= Device.ReadExisting()
                     Return strReceived = "hello"
-                End Function, "the device receives hello, not " & strReceived)
+                End Function, "the device receives hello")
         Assert.Contains("TX>>", Log)
     End Sub
 
