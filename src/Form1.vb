@@ -169,7 +169,12 @@ Public Class Form1
             ' An empty launch path skips the launch, but the attempt line above is still logged.
             If strLaunchPath = "" Then
             Else
-                proc = Process.Start(strLaunchPath, "")
+                ' A program that cannot be started is logged, so the port keeps being read.
+                Try
+                    proc = Process.Start(strLaunchPath, "")
+                Catch ex As Exception
+                    txtEventLog.AppendText(vbNewLine & Now & ": ERR>> " & ex.Message)
+                End Try
             End If
 
         End If

@@ -56,6 +56,11 @@ Public Class SerialTests
         WaitFor(Function() Log.Contains("RX>> B"), "B is logged")
         Assert.Equal(1, Split(Log, "Attempt App Launch!").Length - 1)
         Assert.Equal(1, File.ReadAllLines("marker").Length)
+        'a launch program that is gone is logged
+        Ctl("txtLaunchPath").Text = Path.Combine(WorkDir, "gone.sh")
+        Click("btnWriteLaunch")
+        Device.Write("A")
+        WaitFor(Function() Log.Contains("ERR>>"), "the failed launch is logged")
     End Sub
 
     Public Overrides Sub Dispose()
