@@ -256,8 +256,9 @@ Public Class Form1
         End If
 
         'set the configuration file when the connect button is pressed and write the value to disk
-        intPort = Replace(cboComPort.Text, "COM", "")
-        intBaud = txtBaud.Text
+        ' Val reads empty or non-numeric text as 0, the value a first run saves.
+        intPort = Val(Replace(cboComPort.Text, "COM", ""))
+        intBaud = Val(txtBaud.Text)
 
         ' All eight fields come from the member variables, so launch and kill values are the last
         ' ones saved or read, not unsaved edits in the text boxes. The file is overwritten each

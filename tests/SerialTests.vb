@@ -26,6 +26,12 @@ Public Class SerialTests
         Ctl("cboComPort").Text = "COM7"
         Click("btnConnect")
         Assert.EndsWith("Connection Failed", Log)
+        'as on a first run, with no port chosen and no baud
+        Ctl("cboComPort").Text = ""
+        Ctl("txtBaud").Text = ""
+        Click("btnConnect")
+        Assert.EndsWith("Connection Failed", Log)
+        Assert.Equal("0;0;1;/usr/bin/app;A;0;;", Ini)
     End Sub
 
     <Fact>
