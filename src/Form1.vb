@@ -33,7 +33,7 @@ Public Class Form1
 
     Public Delegate Sub myMethodDelegate(ByVal [text] As String)
     ''' <summary>
-    ''' A single delegate instance is reused for every Invoke from the receive handler.
+    ''' A single delegate instance is reused for every BeginInvoke from the receive handler.
     ''' </summary>
     Dim myD1 As New myMethodDelegate(AddressOf myShowStringMethod)
 
@@ -169,7 +169,7 @@ Public Class Form1
             ' An empty launch path skips the launch, but the attempt line above is still logged.
             If strLaunchPath = "" Then
             Else
-                ' A program that cannot be started is logged, so the port keeps being read.
+                ' A program that cannot be started is logged, and the launcher keeps running.
                 Try
                     proc = Process.Start(strLaunchPath, "")
                 Catch ex As Exception
@@ -434,9 +434,9 @@ Public Class Form1
         ' own.
         myString = SerialPort.ReadExisting
         ' DataReceived runs on a worker thread, so the text is passed to myShowStringMethod
-        ' through Invoke to run on the UI thread. Invoke blocks this thread until that method
-        ' returns, including any program launch.
-        Me.Invoke(myD1, New Object() {myString})
+        ' through BeginInvoke to run on the UI thread. BeginInvoke does not wait for that method,
+        ' so a Close on the UI thread, which waits for this handler, cannot deadlock with it.
+        Me.BeginInvoke(myD1, New Object() {myString})
 
     End Sub
     '*************************************************************************
