@@ -36,7 +36,7 @@ Partial Class Form1
         Me.txtTriggerLaunch = New System.Windows.Forms.TextBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
-        Me.txtTriggetKill = New System.Windows.Forms.TextBox()
+        Me.txtTriggerKill = New System.Windows.Forms.TextBox()
         Me.cboComPort = New System.Windows.Forms.ComboBox()
         Me.btnReadKill = New System.Windows.Forms.Button()
         Me.btnWriteKill = New System.Windows.Forms.Button()
@@ -175,14 +175,14 @@ Partial Class Form1
         Me.Label4.TabIndex = 15
         Me.Label4.Text = "Trigger Char"
         '
-        'txtTriggetKill
+        'txtTriggerKill
         '
-        Me.txtTriggetKill.Enabled = False
-        Me.txtTriggetKill.Location = New System.Drawing.Point(88, 183)
-        Me.txtTriggetKill.MaxLength = 1
-        Me.txtTriggetKill.Name = "txtTriggetKill"
-        Me.txtTriggetKill.Size = New System.Drawing.Size(25, 20)
-        Me.txtTriggetKill.TabIndex = 14
+        Me.txtTriggerKill.Enabled = False
+        Me.txtTriggerKill.Location = New System.Drawing.Point(88, 183)
+        Me.txtTriggerKill.MaxLength = 1
+        Me.txtTriggerKill.Name = "txtTriggerKill"
+        Me.txtTriggerKill.Size = New System.Drawing.Size(25, 20)
+        Me.txtTriggerKill.TabIndex = 14
         '
         'cboComPort
         '
@@ -276,7 +276,7 @@ Partial Class Form1
         Me.Controls.Add(Me.btnWriteKill)
         Me.Controls.Add(Me.cboComPort)
         Me.Controls.Add(Me.Label4)
-        Me.Controls.Add(Me.txtTriggetKill)
+        Me.Controls.Add(Me.txtTriggerKill)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.txtTriggerLaunch)
         Me.Controls.Add(Me.btnReadLaunch)
@@ -310,7 +310,7 @@ Partial Class Form1
     Friend WithEvents txtTriggerLaunch As System.Windows.Forms.TextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents txtTriggetKill As System.Windows.Forms.TextBox
+    Friend WithEvents txtTriggerKill As System.Windows.Forms.TextBox
     Friend WithEvents cboComPort As System.Windows.Forms.ComboBox
     Friend WithEvents btnReadKill As System.Windows.Forms.Button
     Friend WithEvents btnWriteKill As System.Windows.Forms.Button

@@ -75,7 +75,7 @@ Public Class Form1
             End If
 
             txtKillPath.Text = arrayData(6)
-            txtTriggetKill.Text = arrayData(7)
+            txtTriggerKill.Text = arrayData(7)
 
             'populating the variables with existing values
             intPort = arrayData(0)
@@ -346,7 +346,7 @@ Public Class Form1
         End If
         'set variables
         strKillPath = txtKillPath.Text
-        strKillTrigger = txtTriggetKill.Text
+        strKillTrigger = txtTriggerKill.Text
 
         'write to config file
         Using myWriter = New StreamWriter("system.ini")
@@ -405,7 +405,7 @@ Public Class Form1
             End If
 
             txtKillPath.Text = arrayData(6)
-            txtTriggetKill.Text = arrayData(7)
+            txtTriggerKill.Text = arrayData(7)
 
             intKill = arrayData(5)
             strKillPath = arrayData(6)
