@@ -143,13 +143,6 @@ Public Class Form1
         ' followed by CR LF still matches, but "AB" does not.
         myString = myString.Trim
 
-        Try
-
-
-        Catch ex As Exception
-
-        End Try
-
         ' A newline is added only when the log already has text, so the first entry has no leading
         ' blank line. The same pattern is used for every log write.
         If txtEventLog.Text = "" Then
