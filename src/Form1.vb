@@ -155,8 +155,6 @@ Public Class Form1
         'keep in mind that launched programs will only be closed on launcher itself if closed first, otherwise launcher will need to be shutdown manually
         If myString = strLaunchTrigger And chkLaunch.Checked = True Then
 
-            Dim proc As New System.Diagnostics.Process
-
             txtEventLog.AppendText(vbNewLine & Now & ": Attempt App Launch! ")
 
             ' An empty launch path skips the launch, but the attempt line above is still logged.
@@ -164,7 +162,7 @@ Public Class Form1
             Else
                 ' A program that cannot be started is logged, and the launcher keeps running.
                 Try
-                    proc = Process.Start(strLaunchPath, "")
+                    Process.Start(strLaunchPath, "")
                 Catch ex As Exception
                     txtEventLog.AppendText(vbNewLine & Now & ": ERR>> " & ex.Message)
                 End Try
